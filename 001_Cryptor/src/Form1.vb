@@ -12,6 +12,22 @@ Public Class Form1
         AddHandler Me.Load, AddressOf Form1_Load
     End Sub
 
+    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs)
+        Td = New Acura(Year(Now) & "/" & _
+            Month(Now).ToString.PadLeft(2, "0"c) & "/" & _
+            DateAndTime.Day(Now).ToString.PadLeft(2, "0"c))
+        Try
+            bZIP = GetSetting("Cryptor", "Options", "bZIP", IIf(bZIP, "1", "0")) = "1"
+            bOpen = GetSetting("Cryptor", "Options", "bOpen", IIf(bOpen, "1", "0")) = "1"
+            OpenFiltIn = GetSetting("Skater", "Positions", "OpenFiltIn", OpenFiltIn)
+        Catch ex As Exception
+        End Try
+        chbxZIP.Checked = bZIP
+        CheckBox1.Checked = bOpen
+        LinkLabel1.Links(0).LinkData = "http://www.drareren.example/support.asp"
+        LinkLabel2.Links(0).LinkData = "http://www.drareren.example"
+    End Sub
+
     Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Try
             SaveSetting("Cryptor", "Options", "bZIP", IIf(bZIP, "1", "0"))
@@ -294,6 +310,7 @@ Public Class Form1
             If untilStop <> String.Empty Then
                 If untilStop <= Td.Text Then
                     Dim ANo2010 As New frmRegister
+                    ANo2010.curAppName = ".NET Cryptor"
                     ANo2010.ShowDialog()
                     Exit Sub
                 End If
