@@ -15,9 +15,9 @@ Namespace Global.Microsoft.VisualStudio.Zip
         Public Sub New(ByVal zipFileName As String, ByVal baseFolder As String, ByVal fileNames() As String, ByVal keepFolders As Boolean, ByVal overwrite As Boolean)
             Using zip As New ZipArchive(New FileStream(zipFileName, If(overwrite, FileMode.Create, FileMode.CreateNew)), ZipArchiveMode.Create)
                 For Each fileName As String In fileNames
-                    Dim entryName As String = fileName.Replace("\", "/")
-                    If Not keepFolders Then entryName = Path.GetFileName(entryName)
-                    Using source As Stream = File.OpenRead(Path.Combine(baseFolder, fileName)), target As Stream = zip.CreateEntry(entryName).Open()
+                    Dim relativeName As String = fileName.Replace("\", "/").TrimStart("/"c)
+                    Dim entryName As String = If(keepFolders, relativeName, Path.GetFileName(relativeName))
+                    Using source As Stream = File.OpenRead(Path.Combine(baseFolder, relativeName)), target As Stream = zip.CreateEntry(entryName).Open()
                         source.CopyTo(target)
                     End Using
                 Next
