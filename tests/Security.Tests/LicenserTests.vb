@@ -18,7 +18,7 @@ Public Class LicenserTests
         Next
         Assert.False(licenser.Compare("ORD-2026-000124", Issue(licenser, "ORD-2026-000123")))
         Assert.False(licenser.Compare("A1234", "not a registration id"))
-        Assert.False(licenser.Compare("ORD-2026-000123", "bm90IGFuIGlk"))
+        Assert.False(licenser.Compare("ORD-1234", "not a registration id"))
         Assert.False(New Licenser With {.CryptographyPassword = "other"}.Compare("A1234", Issue(licenser, "A1234")))
     End Sub
 

@@ -68,7 +68,7 @@ Public Class Licenser
                     Return False
                 End If
             Else
-                If InStr(Trim(OrderNumber), sPassword) = Len(Trim(OrderNumber)) - 7 Then
+                If Right(Trim(OrderNumber), 8) = sPassword Then
                     Return True
                 Else
                     Return False
@@ -349,7 +349,7 @@ Public Class Licenser
                             Return False
                         End If
                     Else
-                        If InStr(Trim(OrderNumber), sPassword) = Len(Trim(OrderNumber)) - 7 Then
+                        If Right(Trim(OrderNumber), 8) = sPassword Then
                             FoundRegID = True
                         Else
                             Return False
