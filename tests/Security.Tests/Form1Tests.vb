@@ -63,17 +63,29 @@ Public Class Form1Tests
         Answer(AddressOf form.btnEncrypt.PerformClick)
     End Sub
 
-    ''' <summary>Decrypts behind the evaluation date check, which a test clears on its own Form1.</summary>
-    Private Sub DecryptPastTheDateCheck(ByVal password As String)
-        GetType(Form1).GetField("untilStop", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, String.Empty)
+    Private Sub Decrypt(ByVal password As String, Optional ByVal onOpen As Func(Of Form, Boolean) = Nothing)
         form.TabControl1.SelectedTab = form.TabPage2
         form.txbxDecPrj.Text = project
         form.txbxPswDec.Text = password
-        Answer(AddressOf form.Button1.PerformClick)
+        Answer(AddressOf form.Button1.PerformClick, onOpen)
+    End Sub
+
+    ''' <summary>Decrypts behind the evaluation date check, which a test clears on its own Form1.</summary>
+    Private Sub DecryptPastTheDateCheck(ByVal password As String)
+        GetType(Form1).GetField("untilStop", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(form, String.Empty)
+        Decrypt(password)
     End Sub
 
     Private Shared Sub ClickLink(ByVal label As LinkLabel)
         GetType(LinkLabel).GetMethod("OnLinkClicked", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(label, {New LinkLabelLinkClickedEventArgs(label.Links(0))})
+    End Sub
+
+    ''' <summary>Lets the window manager carry out a change of window state; Mono reads the state back from it.</summary>
+    Private Shared Sub Settle()
+        For i As Integer = 1 To 20
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Next
     End Sub
 
     Private Sub AssertEncrypted(ByVal relativeName As String, ByVal original As String)
@@ -172,11 +184,8 @@ Public Class Form1Tests
     Public Sub Decrypt_ShowsTheRegisterDialog_OnceTheEvaluationDateHasPassed()
         Encrypt(project, "secret")
         seen.Clear()
-        form.TabControl1.SelectedTab = form.TabPage2
-        form.txbxDecPrj.Text = project
-        form.txbxPswDec.Text = "secret"
         Dim stage As Integer = 0 ' 0: click "Register now!", 1: wait for its warning, 2: cancel
-        Answer(AddressOf form.Button1.PerformClick,
+        Decrypt("secret",
             Function(open)
                 Dim register As frmRegister = TryCast(open, frmRegister)
                 If register Is Nothing Then
@@ -219,14 +228,6 @@ Public Class Form1Tests
         Assert.Equal({"Success|Decryption of " & project & " is done!"}, seen)
         Assert.False(form.CheckBox1.Checked)
         Assert.False(form.CheckBox1.Enabled)
-    End Sub
-
-    ''' <summary>Lets the window manager carry out a change of window state; Mono reads the state back from it.</summary>
-    Private Shared Sub Settle()
-        For i As Integer = 1 To 20
-            Application.DoEvents()
-            Threading.Thread.Sleep(50)
-        Next
     End Sub
 
     <Fact>
