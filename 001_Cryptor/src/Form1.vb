@@ -218,7 +218,7 @@ Public Class Form1
                     CodeFiles(CodeFiles.GetUpperBound(0)) = dirInfo.Directory.FullName + "\" + Mid(sTmp, LenStr1, Pos1 + 3 - LenStr1)
                     ReDim Preserve CodeFiles(CodeFiles.GetUpperBound(0) + 1)
                 End If
-            Loop Until sTmp Is Nothing Or sTmp = String.Empty
+            Loop Until sTmp Is Nothing
             sr1.Close()
             sr1.Dispose()
 
@@ -231,7 +231,12 @@ Public Class Form1
                     Catch ex As Exception
                     End Try
                     Dim re As New System.IO.StreamReader(CodeFiles(i))
-                    Dim sw As New System.IO.StreamWriter(CodeFiles(i) & ".Crypted_")
+                    Dim sw As System.IO.StreamWriter
+                    Try
+                        sw = New System.IO.StreamWriter(CodeFiles(i) & ".Crypted_")
+                    Catch
+                        re.Close() : Throw
+                    End Try
 
                     Try
                         Dim bIsFirst As Boolean = True
@@ -263,7 +268,9 @@ Public Class Form1
                                 sw.WriteLine(IIf(BoolStr, "' ", "// ") & Encrypt(sTmp, Trim(Me.txbxPswEnc.Text), "1"))
                             End If
                         Loop Until sTmp Is Nothing
+                        sw.Close()
                     Catch ex As Exception
+                        Throw
                     Finally
                         Try
                             re.Close() : sw.Close()
@@ -301,6 +308,7 @@ Public Class Form1
             MessageBox.Show("Encryption of " & sProjectName0 & " is done!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
         Catch ex As Exception 'Error
             prbrEnc.Visible = False
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -380,7 +388,7 @@ Public Class Form1
                     CodeFiles(CodeFiles.GetUpperBound(0)) = dirInfo.Directory.FullName + "\" + Mid(sTmp, LenStr1, Pos1 + 3 - LenStr1)
                     ReDim Preserve CodeFiles(CodeFiles.GetUpperBound(0) + 1)
                 End If
-            Loop Until sTmp Is Nothing Or sTmp = String.Empty
+            Loop Until sTmp Is Nothing
             sr1.Close()
             sr1.Dispose()
 
@@ -394,7 +402,12 @@ Public Class Form1
                     End Try
                     Dim DoChecked As Boolean = False
                     Dim re As New System.IO.StreamReader(CodeFiles(i))
-                    Dim sw As New System.IO.StreamWriter(CodeFiles(i) & ".Crypted_")
+                    Dim sw As System.IO.StreamWriter
+                    Try
+                        sw = New System.IO.StreamWriter(CodeFiles(i) & ".Crypted_")
+                    Catch
+                        re.Close() : Throw
+                    End Try
 
                     Try
                         Dim bIsFirst As Boolean = True
@@ -445,7 +458,9 @@ Public Class Form1
                             End If
                             DoChecked = True
                         Loop Until sTmp Is Nothing
+                        sw.Close()
                     Catch ex As Exception
+                        Throw
                     Finally
                         Try
                             re.Close() : sw.Close()
@@ -483,6 +498,8 @@ Public Class Form1
                 MessageBox.Show("Decryption of " & sProjectName0 & " is done!", "Success", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As Exception 'Error
+            prbrDec.Visible = False
+            MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 

@@ -22,7 +22,8 @@ Public Class Form1Tests
         Directory.CreateDirectory(Path.Combine(folder, "Sub"))
         File.WriteAllText(Path.Combine(folder, "Module1.vb"), Module1)
         File.WriteAllText(Path.Combine(folder, "Sub", "Class1.vb"), Class1)
-        File.WriteAllText(project, "<Project>" & vbLf & "  <ItemGroup>" & vbLf & "    <Compile Include=""Module1.vb"" />" & vbLf &
+        ' A blank line stands before the later entry; the project is read past it.
+        File.WriteAllText(project, "<Project>" & vbLf & "  <ItemGroup>" & vbLf & "    <Compile Include=""Module1.vb"" />" & vbLf & vbLf &
             "    <Compile Include=""Sub\Class1.vb"" />" & vbLf & "  </ItemGroup>" & vbLf & "</Project>" & vbLf)
         form.Show()
         form.chbxZIP.Checked = False
@@ -217,6 +218,18 @@ Public Class Form1Tests
         Assert.Equal({"Success|Decryption of " & project & " is done!"}, seen)
         Assert.Equal(Module1, File.ReadAllText(Path.Combine(folder, "Module1.vb")))
         Assert.Equal(Class1, File.ReadAllText(Path.Combine(folder, "Sub", "Class1.vb")))
+    End Sub
+
+    <Fact>
+    Public Sub EncryptAndDecrypt_ReportAListedFileThatIsMissing()
+        File.Delete(Path.Combine(folder, "Sub", "Class1.vb"))
+        Encrypt(project, "secret")
+        AssertEncrypted("Module1.vb", Module1)
+        DecryptPastTheDateCheck("secret")
+        Assert.Equal(Module1, File.ReadAllText(Path.Combine(folder, "Module1.vb")))
+        Assert.Equal(2, seen.Count)
+        Assert.All(seen, Sub(shown) Assert.Matches("^Error\|.*Class1\.vb", shown))
+        Assert.False(form.prbrDec.Visible)
     End Sub
 
     <Fact>

@@ -1364,6 +1364,7 @@ Public Class Licenser
                 If so = System.Windows.Forms.SortOrder.Ascending Then
                     Array.Sort(nodeTexts)
                 Else
+                    Array.Sort(nodeTexts)
                     Array.Reverse(nodeTexts)
                 End If
                 For i As Integer = ctree.GetNodeCount(False) - 1 To 0 Step -1

@@ -24,6 +24,7 @@ Public Interface IDictionary
     <DispId(2)> ReadOnly Property Count() As Integer
     <DispId(3)> Function Exists(<[In](), MarshalAs(UnmanagedType.Struct)> ByRef Key As Object) As Boolean
     <DispId(4)> Function Items() As <MarshalAs(UnmanagedType.Struct)> Object
+    <SpecialName(), DispId(5)> Sub let_Key(<[In](), MarshalAs(UnmanagedType.Struct)> ByRef Key As Object, <[In](), MarshalAs(UnmanagedType.Struct)> ByRef NewKey As Object)
     <DispId(6)> Function Keys() As <MarshalAs(UnmanagedType.Struct)> Object
     <DispId(7)> Sub Remove(<[In](), MarshalAs(UnmanagedType.Struct)> ByRef Key As Object)
     <DispId(8)> Sub RemoveAll()
