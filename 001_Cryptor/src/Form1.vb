@@ -205,14 +205,14 @@ Public Class Form1
             End If
 
             dirInfo = New System.IO.FileInfo(sProjectName0)
-            Dim BoolStr As Boolean = LCase(dirInfo.Extension) = ".vbproj"
+            Dim bIsVbProject As Boolean = LCase(dirInfo.Extension) = ".vbproj"
             Dim CodeFiles(0) As String
 
             Dim sr1 = New StreamReader(sProjectName0)
             Dim Pos1, LenStr1 As Integer
             Do
                 sTmp = sr1.ReadLine()
-                Pos1 = InStr(sTmp, IIf(BoolStr, ".vb", ".cs") & Chr(34))
+                Pos1 = InStr(sTmp, IIf(bIsVbProject, ".vb", ".cs") & Chr(34))
                 If Pos1 > 0 Then
                     LenStr1 = InStrRev(Mid(sTmp, 1, Pos1), """") + 1
                     CodeFiles(CodeFiles.GetUpperBound(0)) = dirInfo.Directory.FullName + "\" + Mid(sTmp, LenStr1, Pos1 + 3 - LenStr1)
@@ -244,7 +244,7 @@ Public Class Form1
                             sTmp = re.ReadLine()
                             If bIsFirst Then
                                 bIsFirst = False
-                                If InStr(sTmp, IIf(BoolStr, "'", "//") & " The source code encrypted ") = 1 Then
+                                If InStr(sTmp, IIf(bIsVbProject, "'", "//") & " The source code encrypted ") = 1 Then
                                     Try
                                         re.Close() : sw.Close()
                                         re.Dispose() : sw.Dispose()
@@ -258,14 +258,14 @@ Public Class Form1
                                     MessageBox.Show("The " & sProjectName0 & " project is already encrypted!", "Do not encrypt one more time", MessageBoxButtons.OK, MessageBoxIcon.Error)
                                     Exit Sub
                                 Else
-                                    sw.WriteLine(IIf(BoolStr, "'", "//") & " The source code encrypted by using .NET Cryptor utility (Skater .NET Obfuscator package) " & Chr(32) & "Copyright © DrareRen")
+                                    sw.WriteLine(IIf(bIsVbProject, "'", "//") & " The source code encrypted by using .NET Cryptor utility (Skater .NET Obfuscator package) " & Chr(32) & "Copyright © DrareRen")
                                 End If
                             End If
                             If sTmp Is Nothing Then Exit Do
                             If sTmp = String.Empty Then
                                 sw.WriteLine()
                             Else
-                                sw.WriteLine(IIf(BoolStr, "' ", "// ") & Encrypt(sTmp, Trim(Me.txbxPswEnc.Text), "1"))
+                                sw.WriteLine(IIf(bIsVbProject, "' ", "// ") & Encrypt(sTmp, Trim(Me.txbxPswEnc.Text), "1"))
                             End If
                         Loop Until sTmp Is Nothing
                         sw.Close()
@@ -295,11 +295,11 @@ Public Class Form1
             If chbxZIP.Checked Then 'Create zip file
                 Try
                     Dim sPath As String = dirInfo.Directory.FullName + "\"
-                    Dim Array1() As String = System.IO.Directory.GetFiles(sPath, "*.*", System.IO.SearchOption.AllDirectories)
-                    For i = 0 To Array1.GetUpperBound(0)
-                        Array1(i) = Replace(Array1(i), sPath, "")
+                    Dim FileNames() As String = System.IO.Directory.GetFiles(sPath, "*.*", System.IO.SearchOption.AllDirectories)
+                    For i = 0 To FileNames.GetUpperBound(0)
+                        FileNames(i) = Replace(FileNames(i), sPath, "")
                     Next
-                    Dim zip As New ZipFileCompressor(sPath + dirInfo.Name + "_Encrypted.zip", sPath, Array1, True, True)
+                    Dim zip As New ZipFileCompressor(sPath + dirInfo.Name + "_Encrypted.zip", sPath, FileNames, True, True)
                 Catch ex As Exception
                 End Try
             End If
@@ -375,14 +375,14 @@ Public Class Form1
 
 
             dirInfo = New System.IO.FileInfo(sProjectName0)
-            Dim BoolStr As Boolean = LCase(dirInfo.Extension) = ".vbproj"
+            Dim bIsVbProject As Boolean = LCase(dirInfo.Extension) = ".vbproj"
             Dim CodeFiles(0) As String
 
             Dim sr1 = New StreamReader(sProjectName0)
             Dim Pos1, LenStr1 As Integer
             Do
                 sTmp = sr1.ReadLine()
-                Pos1 = InStr(sTmp, IIf(BoolStr, ".vb", ".cs") & Chr(34))
+                Pos1 = InStr(sTmp, IIf(bIsVbProject, ".vb", ".cs") & Chr(34))
                 If Pos1 > 0 Then
                     LenStr1 = InStrRev(Mid(sTmp, 1, Pos1), """") + 1
                     CodeFiles(CodeFiles.GetUpperBound(0)) = dirInfo.Directory.FullName + "\" + Mid(sTmp, LenStr1, Pos1 + 3 - LenStr1)
@@ -414,7 +414,7 @@ Public Class Form1
                         Do
                             sTmp = re.ReadLine()
                             If bIsFirst Then
-                                If InStr(sTmp, IIf(BoolStr, "'", "//") & " The source code encrypted ") <> 1 Then
+                                If InStr(sTmp, IIf(bIsVbProject, "'", "//") & " The source code encrypted ") <> 1 Then
                                     Try
                                         re.Close() : sw.Close()
                                         re.Dispose() : sw.Dispose()
@@ -433,7 +433,7 @@ Public Class Form1
                                 If sTmp = String.Empty Then
                                     sw.WriteLine(String.Empty)
                                 Else
-                                    sTmp = Trim(Mid(sTmp, IIf(BoolStr, 3, 4)))
+                                    sTmp = Trim(Mid(sTmp, IIf(bIsVbProject, 3, 4)))
                                     If sTmp = String.Empty Then
                                         sw.WriteLine(String.Empty)
                                     Else
@@ -487,8 +487,8 @@ Public Class Form1
             If CheckBox1.Checked Then
                 Try
                     Me.WindowState = FormWindowState.Minimized
-                    Dim Lex As String() = {Chr(34), GetFolderPath(SpecialFolder.CommonProgramFiles), "\microsoft shared\MSEnv\VSLauncher.exe" & Chr(34) & Chr(32) & Chr(34), sProjectName0, Chr(34)}
-                    Shell(Lex(0) + Lex(1) + Lex(2) + Lex(3) + Lex(4), AppWinStyle.NormalFocus, True)
+                    Dim LauncherCmd As String() = {Chr(34), GetFolderPath(SpecialFolder.CommonProgramFiles), "\microsoft shared\MSEnv\VSLauncher.exe" & Chr(34) & Chr(32) & Chr(34), sProjectName0, Chr(34)}
+                    Shell(LauncherCmd(0) + LauncherCmd(1) + LauncherCmd(2) + LauncherCmd(3) + LauncherCmd(4), AppWinStyle.NormalFocus, True)
                 Catch ex As Exception
                     CheckBox1.Checked = False
                     CheckBox1.Enabled = False
@@ -543,9 +543,9 @@ Public Class Form1
             Dim cs As New CryptoStream(ms, EncAlgo.CreateDecryptor(), CryptoStreamMode.Write)
             cs.Write(ToBeDecrypted, 0, ToBeDecrypted.Length)
             cs.Close()
-            Dim DecryptedPwd As Byte() = ms.ToArray()
+            Dim DecryptedBytes As Byte() = ms.ToArray()
             ms.Close()
-            Return StrReverse(System.Text.Encoding.Unicode.GetString(DecryptedPwd))
+            Return StrReverse(System.Text.Encoding.Unicode.GetString(DecryptedBytes))
         Catch
             Return String.Empty
         End Try
