@@ -8,7 +8,7 @@ Namespace Scripting
 <ComImport()> _
 <Guid("42C642C1-97E1-11CF-978F-00A02463E06F")> _
 <ComConversionLoss()> _
-<TypeLibType(4176S)> _
+<TypeLibType(TypeLibTypeFlags.FHidden Or TypeLibTypeFlags.FDual Or TypeLibTypeFlags.FDispatchable)> _
 Public Interface IDictionary
     Inherits System.Collections.IEnumerable
 
@@ -34,10 +34,10 @@ Public Interface IDictionary
     ''' DispId -4 is the enumeration slot. Shadows hides the inherited method so this one, wrapped
     ''' by the marshaler as an IEnumerator, is called.
     ''' </summary>
-    <DispId(-4), TypeLibFunc(1S)> _
+    <DispId(-4), TypeLibFunc(TypeLibFuncFlags.FRestricted)> _
     Shadows Function GetEnumerator() As <MarshalAs(UnmanagedType.CustomMarshaler, MarshalType:="System.Runtime.InteropServices.CustomMarshalers.EnumeratorToEnumVariantMarshaler, CustomMarshalers, Version=1.0.3300.0, Culture=neutral, PublicKeyToken=b03f5f7f11d50a3a")> System.Collections.IEnumerator
 
-    <SpecialName(), DispId(10), TypeLibFunc(64S)> _
+    <SpecialName(), DispId(10), TypeLibFunc(TypeLibFuncFlags.FHidden)> _
     Function get_HashVal(<[In](), MarshalAs(UnmanagedType.Struct)> ByRef Key As Object) As <MarshalAs(UnmanagedType.Struct)> Object
 
 End Interface
