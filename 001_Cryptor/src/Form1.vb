@@ -269,8 +269,6 @@ Public Class Form1
                             End If
                         Loop Until sTmp Is Nothing
                         sw.Close()
-                    Catch ex As Exception
-                        Throw
                     Finally
                         Try
                             re.Close() : sw.Close()
@@ -459,8 +457,6 @@ Public Class Form1
                             DoChecked = True
                         Loop Until sTmp Is Nothing
                         sw.Close()
-                    Catch ex As Exception
-                        Throw
                     Finally
                         Try
                             re.Close() : sw.Close()
